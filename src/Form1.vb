@@ -1,0 +1,143 @@
+Imports NationalInstruments.VisaNS
+Public Class Form1
+
+    Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim resources As String
+        Dim rscStrings As String()
+        Dim rscString As String
+        Dim usbAddr As String = ""
+        Dim find_USB As Boolean = True
+        Dim scan_Reading As Integer
+        Dim col As DataGridViewRow
+
+        ' One row is kept, the grid's new-row placeholder, which cannot be removed.
+        While DataGridView1.Rows.Count > 1
+            col = DataGridView1.Rows(0)
+            DataGridView1.Rows.Remove(col)
+        End While
+
+
+
+        Dim buffer(10) As String
+
+        rscStrings = ResourceManager.GetLocalManager().FindResources("?*")
+
+        For Each rscString In rscStrings
+            If (rscString.Contains("0x164E::0x0DAD")) Then
+                find_USB = False
+                usbAddr = rscString
+                Exit For
+
+            End If
+        Next
+
+        If (find_USB) Then
+            MsgBox("M3500A USB device not found.")
+            Return
+        End If
+
+        Dim session As MessageBasedSession = ResourceManager.GetLocalManager().Open(usbAddr)
+        session.Write("*RST")
+        session.Write("*CLS")
+        session.Write("ROUT:STAT?")
+        resources = session.ReadString()
+
+        If (resources.Contains("1")) Then
+            ' The box is rewritten, so the count sent to the meter is always the clamped 2 to
+            ' 2000.
+            If (Val(TextBox1.Text) > 2000) Then
+                TextBox1.Text = 2000
+            ElseIf (Val(TextBox1.Text) <= 1) Then
+                TextBox1.Text = 2
+            End If
+            scan_Reading = Val(TextBox1.Text)
+        Else
+            MsgBox("Device Scanner card not found.", MsgBoxStyle.Exclamation, "M3500A Scanner card example")
+            'put it in the local mode when done.
+            session.Write("system:local")
+            session.Dispose()
+            Return
+        End If
+
+        session.Write("CONF:VOLT:DC")
+        session.Write("SENS:VOLT:DC:RANG:AUTO ON")
+
+        ' 1 ~ 2000
+        session.Write("ROUT:SCAN:COUNT " + TextBox1.Text)
+
+        'Time of channel sacnning - range : 0.2 ~ 60 ( second)
+        session.Write("ROUT:SCAN:TIMER 0.2")
+
+        'channel number ,function
+        For i As Integer = 1 To 10 Step 1
+            session.Write("ROUT:SCAN:FUNC " + i.ToString + ",""VOLT:DC""")
+        Next
+
+        session.Write("ROUT:SCAN")
+
+        ' This polls until the scan count is reached. There is no other exit.
+        While (True)
+            session.Write("ROUT:SCAN:STAT?")
+            System.Windows.Forms.Application.DoEvents()
+            resources = session.ReadString()
+            Label2.Text = (CInt(resources)).ToString + " / " + TextBox1.Text
+            If (Val(resources) >= Val(TextBox1.Text)) Then
+                Exit While
+            End If
+        End While
+
+        Dim originaltimeout As Integer = session.Timeout
+        ' The bulk fetch can take longer than the default timeout. The old value is restored after
+        ' parsing.
+        session.Timeout = 20000
+        session.Write("FETCH?")
+        ' Each reading takes 16 characters in the FETCH? reply, 15 for the value and one
+        ' separator. A count of 10 gives 160 characters: ten fields, one grid row.
+        scan_Reading *= 16
+        ' The largest count, 2000, needs 2000 × 16 = 32000 characters, so this limit fits every
+        ' allowed count.
+        resources = session.ReadString(32001)
+        Dim index As Integer = 0
+
+        While (index < scan_Reading)
+            For i As Integer = 0 To 9
+                buffer(i) = ""
+            Next
+            Dim m As Integer = 0
+
+            ' A short final group leaves the remaining cells blank, because the buffer is cleared
+            ' before each row.
+            While (m < 10)
+                If (index >= scan_Reading) Then
+                    Exit While
+                End If
+                buffer(m) = resources.Substring(index, 15)
+                index += 16
+                m += 1
+            End While
+
+            DataGridView1.Rows.Add(buffer)
+        End While
+        session.Timeout = originaltimeout
+
+        'put it in the local mode when done.
+        session.Write("system:local")
+        session.Dispose()
+        MsgBox("End of Job.", MsgBoxStyle.Information, "M3500A Scanner card example")
+
+    End Sub
+
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        End
+    End Sub
+End Class
