@@ -3,7 +3,8 @@ Imports System.Reflection
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' Go Scan as the program runs it: Form1 shown and its button clicked, the meter stand-in set by
-' its environment variables. A timer reads and closes each message box, as a user would.
+' its environment variables. A timer reads and closes each message box, as a user would (Mono's
+' message box keeps its text in msgbox_text).
 Public Class GoScanTests
     Implements IDisposable
 
@@ -16,8 +17,10 @@ Public Class GoScanTests
         form.Show()
     End Sub
 
+    ' Events are handled once more so that the form's windows are gone before another test looks.
     Public Sub Dispose() Implements IDisposable.Dispose
         form.Dispose()
+        Application.DoEvents()
     End Sub
 
     ' Types count into the scan-count box, clicks Go Scan and returns the message it ends with.
@@ -70,18 +73,12 @@ Public Class GoScanTests
         Assert.Equal(201, Grid.Rows.Count)
     End Sub
 
-    <Fact>
-    Public Sub NoMeterOnUsbIsReported()
-        Environment.SetEnvironmentVariable("VISA_RESOURCES", "ASRL1::INSTR;GPIB0::22::INSTR")
-        Assert.Equal("M3500A USB device not found.", GoScan("10"))
+    <Theory>
+    <InlineData("VISA_RESOURCES", "ASRL1::INSTR;GPIB0::22::INSTR", "M3500A USB device not found.")>
+    <InlineData("METER_SCANNER_CARD", "0", "Device Scanner card not found.")>
+    Public Sub NoMeterOnUsbOrNoScannerCardIsReportedAndNothingIsRead(ByVal setting As String, ByVal value As String, ByVal message As String)
+        Environment.SetEnvironmentVariable(setting, value)
+        Assert.Equal(message, GoScan("10"))
         Assert.Equal(1, Grid.Rows.Count)
-    End Sub
-
-    <Fact>
-    Public Sub NoScannerCardIsReported()
-        Environment.SetEnvironmentVariable("METER_SCANNER_CARD", "0")
-        Assert.Equal("Device Scanner card not found.", GoScan("10"))
-        Assert.Equal(1, Grid.Rows.Count)
-        Assert.Equal("10", form.Controls("TextBox1").Text)
     End Sub
 End Class

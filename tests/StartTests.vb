@@ -1,5 +1,6 @@
-' The program as a user starts it, under the X display the tests run on: its window comes up, and a
-' click on Exit ends it. xdotool finds the window and clicks.
+' The program as a user starts it, under the X display the tests run on: its window comes up, Go Scan
+' ends with a message box, and after it a click on Exit ends the program. xdotool finds each window
+' (Mono names a control's window after its text) and clicks it.
 Public Class StartTests
 
     Private Shared Function Xdotool(ByVal arguments As String) As String
@@ -9,21 +10,25 @@ Public Class StartTests
         End Using
     End Function
 
+    ' Clicks the window named name. A window can show, or be made anew, before it takes clicks, so it
+    ' is looked up and clicked again until done says the click has taken.
+    Private Shared Sub Click(ByVal name As String, ByVal done As Func(Of Boolean))
+        For tries As Integer = 1 To 20
+            Xdotool("search --sync --onlyvisible --name """ & name & """ mousemove --window %1 5 5 click 1")
+            Threading.Thread.Sleep(500)
+            If done() Then Return
+        Next
+        Assert.True(done())
+    End Sub
+
     <Fact>
-    Public Sub StartShowsForm1AndExitEndsTheProgram()
-        Using program As Process = Process.Start(New ProcessStartInfo("mono", """" & GetType(Form1).Assembly.Location & """") With {.UseShellExecute = False})
+    Public Sub StartShowsForm1AndExitEndsTheProgramAfterAScan()
+        Using program As Process = Process.Start(New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "scancard.exe") & """") With {.UseShellExecute = False})
             Try
-                Dim window As String = Xdotool("search --sync --name ^Form1$")
-                Assert.NotEqual("", window)
-                ' Exit's centre in the form's design units, scaled as the window is to its design width.
-                Dim scale As Double = CInt(Xdotool("getwindowgeometry --shell " & window).Split(vbLf)(3).Substring(6)) / 742
-                ' The window can show before it takes clicks, so the click is repeated until the program ends.
-                Dim tries As Integer = 0
-                Do
-                    Xdotool("mousemove --window " & window & " " & CInt(656 * scale) & " " & CInt(28 * scale) & " click 1")
-                    tries += 1
-                Loop Until program.WaitForExit(1000) OrElse tries = 20
-                Assert.True(program.HasExited)
+                Assert.NotEqual("", Xdotool("search --sync --name ^Form1$"))
+                Click("^Go Scan$", Function() Xdotool("search --onlyvisible --name ""^M3500A Scanner card example$""") <> "")
+                Click("^OK$", Function() Xdotool("search --onlyvisible --name ""^M3500A Scanner card example$""") = "")
+                Click("^Exit $", Function() program.WaitForExit(1000))
                 Assert.Equal(0, program.ExitCode)
             Finally
                 If Not program.HasExited Then program.Kill()
