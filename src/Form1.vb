@@ -46,92 +46,104 @@ Public Class Form1
         End If
 
         Dim session As MessageBasedSession = ResourceManager.GetLocalManager().Open(usbAddr)
-        session.Write("*RST")
-        session.Write("*CLS")
-        session.Write("ROUT:STAT?")
-        resources = session.ReadString()
+        ' Go Scan stays off while the scan runs, as DoEvents below would let a second click start
+        ' another scan inside this one.
+        Button1.Enabled = False
+        Try
+            session.Write("*RST")
+            session.Write("*CLS")
+            session.Write("ROUT:STAT?")
+            resources = session.ReadString()
 
-        If (resources.Contains("1")) Then
-            ' The box is rewritten, so the count sent to the meter is always the clamped 2 to
-            ' 2000.
-            If (Val(TextBox1.Text) > 2000) Then
-                TextBox1.Text = 2000
-            ElseIf (Val(TextBox1.Text) <= 1) Then
-                TextBox1.Text = 2
+            If (resources.Contains("1")) Then
+                ' The box is rewritten, so the count sent to the meter is always the clamped 2 to
+                ' 2000.
+                If (Val(TextBox1.Text) > 2000) Then
+                    TextBox1.Text = 2000
+                ElseIf (Val(TextBox1.Text) <= 1) Then
+                    TextBox1.Text = 2
+                End If
+                scan_Reading = Val(TextBox1.Text)
+            Else
+                MsgBox("Device Scanner card not found.", MsgBoxStyle.Exclamation, "M3500A Scanner card example")
+                'put it in the local mode when done.
+                session.Write("system:local")
+                session.Dispose()
+                Return
             End If
-            scan_Reading = Val(TextBox1.Text)
-        Else
-            MsgBox("Device Scanner card not found.", MsgBoxStyle.Exclamation, "M3500A Scanner card example")
+
+            session.Write("CONF:VOLT:DC")
+            session.Write("SENS:VOLT:DC:RANG:AUTO ON")
+
+            ' 1 ~ 2000
+            session.Write("ROUT:SCAN:COUNT " + TextBox1.Text)
+
+            'Time of channel sacnning - range : 0.2 ~ 60 ( second)
+            session.Write("ROUT:SCAN:TIMER 0.2")
+
+            'channel number ,function
+            For i As Integer = 1 To 10 Step 1
+                session.Write("ROUT:SCAN:FUNC " + i.ToString + ",""VOLT:DC""")
+            Next
+
+            session.Write("ROUT:SCAN")
+
+            ' This polls until the scan count is reached. There is no other exit.
+            While (True)
+                session.Write("ROUT:SCAN:STAT?")
+                System.Windows.Forms.Application.DoEvents()
+                resources = session.ReadString()
+                Label2.Text = (CInt(resources)).ToString + " / " + scan_Reading.ToString
+                If (Val(resources) >= scan_Reading) Then
+                    Exit While
+                End If
+            End While
+
+            Dim originaltimeout As Integer = session.Timeout
+            ' The bulk fetch can take longer than the default timeout. The old value is restored after
+            ' parsing.
+            session.Timeout = 20000
+            session.Write("FETCH?")
+            ' Each reading takes 16 characters in the FETCH? reply, 15 for the value and one
+            ' separator. A count of 10 gives 160 characters: ten fields, one grid row.
+            scan_Reading *= 16
+            ' The largest count, 2000, needs 2000 × 16 = 32000 characters, so this limit fits every
+            ' allowed count.
+            resources = session.ReadString(32001)
+            Dim index As Integer = 0
+
+            While (index < scan_Reading)
+                For i As Integer = 0 To 9
+                    buffer(i) = ""
+                Next
+                Dim m As Integer = 0
+
+                ' A short final group leaves the remaining cells blank, because the buffer is cleared
+                ' before each row.
+                While (m < 10)
+                    If (index >= scan_Reading) Then
+                        Exit While
+                    End If
+                    buffer(m) = resources.Substring(index, 15)
+                    index += 16
+                    m += 1
+                End While
+
+                DataGridView1.Rows.Add(buffer)
+            End While
+            session.Timeout = originaltimeout
+
             'put it in the local mode when done.
             session.Write("system:local")
             session.Dispose()
-            Return
-        End If
-
-        session.Write("CONF:VOLT:DC")
-        session.Write("SENS:VOLT:DC:RANG:AUTO ON")
-
-        ' 1 ~ 2000
-        session.Write("ROUT:SCAN:COUNT " + TextBox1.Text)
-
-        'Time of channel sacnning - range : 0.2 ~ 60 ( second)
-        session.Write("ROUT:SCAN:TIMER 0.2")
-
-        'channel number ,function
-        For i As Integer = 1 To 10 Step 1
-            session.Write("ROUT:SCAN:FUNC " + i.ToString + ",""VOLT:DC""")
-        Next
-
-        session.Write("ROUT:SCAN")
-
-        ' This polls until the scan count is reached. There is no other exit.
-        While (True)
-            session.Write("ROUT:SCAN:STAT?")
-            System.Windows.Forms.Application.DoEvents()
-            resources = session.ReadString()
-            Label2.Text = (CInt(resources)).ToString + " / " + TextBox1.Text
-            If (Val(resources) >= Val(TextBox1.Text)) Then
-                Exit While
-            End If
-        End While
-
-        Dim originaltimeout As Integer = session.Timeout
-        ' The bulk fetch can take longer than the default timeout. The old value is restored after
-        ' parsing.
-        session.Timeout = 20000
-        session.Write("FETCH?")
-        ' Each reading takes 16 characters in the FETCH? reply, 15 for the value and one
-        ' separator. A count of 10 gives 160 characters: ten fields, one grid row.
-        scan_Reading *= 16
-        ' The largest count, 2000, needs 2000 × 16 = 32000 characters, so this limit fits every
-        ' allowed count.
-        resources = session.ReadString(32001)
-        Dim index As Integer = 0
-
-        While (index < scan_Reading)
-            For i As Integer = 0 To 9
-                buffer(i) = ""
-            Next
-            Dim m As Integer = 0
-
-            ' A short final group leaves the remaining cells blank, because the buffer is cleared
-            ' before each row.
-            While (m < 10)
-                If (index >= scan_Reading) Then
-                    Exit While
-                End If
-                buffer(m) = resources.Substring(index, 15)
-                index += 16
-                m += 1
-            End While
-
-            DataGridView1.Rows.Add(buffer)
-        End While
-        session.Timeout = originaltimeout
-
-        'put it in the local mode when done.
-        session.Write("system:local")
-        session.Dispose()
+        Catch
+            'put it in the local mode when a step fails.
+            session.Write("system:local")
+            Throw
+        Finally
+            Button1.Enabled = True
+            session.Dispose()
+        End Try
         MsgBox("End of Job.", MsgBoxStyle.Information, "M3500A Scanner card example")
 
     End Sub

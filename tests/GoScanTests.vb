@@ -73,6 +73,21 @@ Public Class GoScanTests
         Assert.Equal(201, Grid.Rows.Count)
     End Sub
 
+    ' While the scan polls the meter, at 3 of 25, a new count is typed and Go Scan clicked again.
+    <Fact>
+    Public Sub GoScanAndANewCountDuringAScanLeaveThatScanAsItIs()
+        AddHandler form.Controls("Label2").TextChanged,
+            Sub()
+                If form.Controls("Label2").Text = "3 / 25" Then
+                    form.Controls("TextBox1").Text = "5"
+                    CType(form.Controls("Button1"), Button).PerformClick()
+                End If
+            End Sub
+        Assert.Equal("End of Job.", GoScan("25"))
+        Assert.Equal("25 / 25", form.Controls("Label2").Text)
+        Assert.Equal(4, Grid.Rows.Count)
+    End Sub
+
     <Theory>
     <InlineData("VISA_RESOURCES", "ASRL1::INSTR;GPIB0::22::INSTR", "M3500A USB device not found.")>
     <InlineData("METER_SCANNER_CARD", "0", "Device Scanner card not found.")>
