@@ -11,7 +11,7 @@ Public Class Form1
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim resources As String
+        Dim reply As String
         Dim rscStrings As String()
         Dim rscString As String
         Dim usbAddr As String = ""
@@ -53,9 +53,9 @@ Public Class Form1
             session.Write("*RST")
             session.Write("*CLS")
             session.Write("ROUT:STAT?")
-            resources = session.ReadString()
+            reply = session.ReadString()
 
-            If (resources.Contains("1")) Then
+            If (reply.Contains("1")) Then
                 ' The box is rewritten, so the count sent to the meter is always the clamped 2 to
                 ' 2000.
                 If (Val(TextBox1.Text) > 2000) Then
@@ -92,9 +92,9 @@ Public Class Form1
             While (True)
                 session.Write("ROUT:SCAN:STAT?")
                 System.Windows.Forms.Application.DoEvents()
-                resources = session.ReadString()
-                Label2.Text = (CInt(resources)).ToString + " / " + scan_Reading.ToString
-                If (Val(resources) >= scan_Reading) Then
+                reply = session.ReadString()
+                Label2.Text = (CInt(reply)).ToString + " / " + scan_Reading.ToString
+                If (Val(reply) >= scan_Reading) Then
                     Exit While
                 End If
             End While
@@ -109,7 +109,7 @@ Public Class Form1
             scan_Reading *= 16
             ' The largest count, 2000, needs 2000 × 16 = 32000 characters, so this limit fits every
             ' allowed count.
-            resources = session.ReadString(32001)
+            reply = session.ReadString(32001)
             Dim index As Integer = 0
 
             While (index < scan_Reading)
@@ -124,7 +124,7 @@ Public Class Form1
                     If (index >= scan_Reading) Then
                         Exit While
                     End If
-                    buffer(m) = resources.Substring(index, 15)
+                    buffer(m) = reply.Substring(index, 15)
                     index += 16
                     m += 1
                 End While
