@@ -15,7 +15,7 @@ Public Class Form1
         Dim rscStrings As String()
         Dim rscString As String
         Dim usbAddr As String = ""
-        Dim find_USB As Boolean = True
+        Dim usbNotFound As Boolean = True
         Dim scan_Reading As Integer
         Dim col As DataGridViewRow
 
@@ -33,14 +33,14 @@ Public Class Form1
 
         For Each rscString In rscStrings
             If (rscString.Contains("0x164E::0x0DAD")) Then
-                find_USB = False
+                usbNotFound = False
                 usbAddr = rscString
                 Exit For
 
             End If
         Next
 
-        If (find_USB) Then
+        If (usbNotFound) Then
             MsgBox("M3500A USB device not found.")
             Return
         End If
