@@ -17,12 +17,10 @@ Public Class Form1
         Dim usbAddr As String = ""
         Dim usbNotFound As Boolean = True
         Dim scan_Reading As Integer
-        Dim col As DataGridViewRow
 
         ' One row is kept, the grid's new-row placeholder, which cannot be removed.
         While DataGridView1.Rows.Count > 1
-            col = DataGridView1.Rows(0)
-            DataGridView1.Rows.Remove(col)
+            DataGridView1.Rows.Remove(DataGridView1.Rows(0))
         End While
 
 
