@@ -91,7 +91,7 @@ Public Class Form1
                 session.Write("ROUT:SCAN:STAT?")
                 System.Windows.Forms.Application.DoEvents()
                 reply = session.ReadString()
-                Label2.Text = (CInt(reply)).ToString + " / " + scan_Reading.ToString
+                Label2.Text = CInt(reply).ToString + " / " + scan_Reading.ToString
                 If (Val(reply) >= scan_Reading) Then
                     Exit While
                 End If
