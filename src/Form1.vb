@@ -66,7 +66,6 @@ Public Class Form1
                 MsgBox("Device Scanner card not found.", MsgBoxStyle.Exclamation, "M3500A Scanner card example")
                 'put it in the local mode when done.
                 session.Write("system:local")
-                session.Dispose()
                 Return
             End If
 
@@ -133,7 +132,6 @@ Public Class Form1
 
             'put it in the local mode when done.
             session.Write("system:local")
-            session.Dispose()
         Catch
             'put it in the local mode when a step fails.
             session.Write("system:local")
